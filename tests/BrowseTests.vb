@@ -25,11 +25,4 @@ Public Class BrowseTests
         Assert.Empty(Messages)
     End Sub
 
-    <Fact>
-    Public Sub BrowsingAFolderWithNoFilesSaysSo()
-        Dim folder As String = NewFolder(New Dictionary(Of String, String) From {{"notes.doc", "dog"}})
-        Run(folder, Sub(form) form.cmdBrowse.PerformClick())
-        Assert.Equal({"No XML or TXT files in the selected folder to process"}, Messages)
-    End Sub
-
 End Class

@@ -13,6 +13,16 @@ Public Class SearchTests
         Return text
     End Function
 
+    ''' <summary>Browses the folder and searches it for "dog" with Include Inflections ticked.</summary>
+    Private Shared Function BrowseAndSearchForDog(ByVal folder As String) As String
+        Dim output As String = Nothing
+        Run(folder, Sub(form)
+                        form.cmdBrowse.PerformClick()
+                        output = Search(form, "dog", True)
+                    End Sub)
+        Return output
+    End Function
+
     <Fact>
     Public Sub SearchWritesTheSentencesByWholeWordOrSubstring()
         Dim folder As String = NewFolder(New Dictionary(Of String, String) From {{"a.txt", "The dog ran. Hotdogs are sold here. A cat sat."}})
@@ -52,11 +62,7 @@ Public Class SearchTests
         Dim folder As String = NewFolder(New Dictionary(Of String, String) From {
             {"a.txt", "dog one. two dog three."},
             {"c.txt", "x। y dog॥ z dog and dog؟ w۔ v dog"}})
-        Dim output As String = Nothing
-        Run(folder, Sub(form)
-                        form.cmdBrowse.PerformClick()
-                        output = Search(form, "dog", True)
-                    End Sub)
+        Dim output As String = BrowseAndSearchForDog(folder)
         Dim a As String = Path.Combine(folder, "a") & ": ", c As String = Path.Combine(folder, "c") & ": "
         Assert.Equal(a & "<<dog>> one" & vbNewLine & a & "two <<dog>> three." & vbNewLine &
                      c & "y <<dog>>॥" & vbNewLine & c & "z <<dog>> and <<dog>>؟" & vbNewLine & c & "v <<dog>>", output)
@@ -67,11 +73,7 @@ Public Class SearchTests
         Dim folder As String = NewFolder(New Dictionary(Of String, String) From {
             {"b.xml", "<Doc>dog title<p>One dog.</p><p>Two dog</p></Doc>"},
             {"a.txt", "Head dog. Body."}})
-        Dim output As String = Nothing
-        Run(folder, Sub(form)
-                        form.cmdBrowse.PerformClick()
-                        output = Search(form, "dog", True)
-                    End Sub)
+        Dim output As String = BrowseAndSearchForDog(folder)
         Dim a As String = Path.Combine(folder, "a") & ": ", b As String = Path.Combine(folder, "b") & ": "
         Assert.Equal(a & "Head <<dog>>" & vbNewLine & b & "One <<dog>>" & vbNewLine & b & "Two <<dog>> ", output)
     End Sub
