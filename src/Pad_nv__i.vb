@@ -8,6 +8,7 @@ Public Class Padānvēṣi
 #Region "File Processing"
 
     Dim Keyword As String
+    Dim IncludeInflections As Boolean
     Dim CumiliativeCountOfAllThreads As Integer
     Dim alTotal As New ArrayList
  Dim alFL As New ArrayList
@@ -116,6 +117,8 @@ Public Class Padānvēṣi
             MsgBox("Selected folder has no txt or xml files", MsgBoxStyle.Information)
         Else
             'Keyword & XML
+            Keyword = txtKeyword.Text.Trim
+            IncludeInflections = chkIncludeInflections.Checked
             CumiliativeCountOfAllThreads = 0
             tim.Start()
             CumiliativeCountOfAllThreads = 1
@@ -182,15 +185,17 @@ Public Class Padānvēṣi
         Dim sr As StreamReader
         Dim s As String
         Dim FileName As String
+        ' Any error in this procedure resumes at the next statement. A file that can't be opened
+        ' or read leaves s empty, so it is skipped and the rest of the list is still searched.
+        On Error Resume Next
         For i As Integer = 0 To ArgType.ali.Count - 1
             'Get File
+            s = ""
             sr = File.OpenText(ArgType.ali(i).ToString)
             s = sr.ReadToEnd
             sr.Close()
-            On Error Resume Next
             ' If the text has no "<p>", IndexOf gives -1 and Substring throws. Resume Next then
-            ' keeps the whole file in s. From here on, any error in this procedure, including in
-            ' later iterations, resumes at the next statement.
+            ' keeps the whole file in s.
             s = s.Substring(s.IndexOf("<p>"))
             s = s.Replace("</p>", " ")
             s = s.Replace("<p>", " ")
@@ -210,7 +215,7 @@ Public Class Padānvēṣi
             SetLabelText_ThreadSafe(ArgType.l, ArgType.lblIndex.ToString & ": " & i.ToString & "/" & CType(ArgType.ali.Count - 1, String) & vbNewLine)
 
             ' This feeds the progress bar read by tim_Tick.
-            CumiliativeCountOfAllThreads += 1
+            Interlocked.Increment(CumiliativeCountOfAllThreads)
         Next
     End Sub
 
@@ -255,10 +260,11 @@ Public Class Padānvēṣi
         strOutput = strOutput.Replace("</Doc>", "")
         If strOutput.Trim.Length > 0 Then
             'Write to disk
-            Dim sw As New StreamWriter(My.Computer.FileSystem.CurrentDirectory & "\" & txtKeyword.Text & ".txt")
+            Dim OutputFile As String = My.Computer.FileSystem.CurrentDirectory & "\" & String.Join("_", txtKeyword.Text.Split(Path.GetInvalidFileNameChars)) & ".txt"
+            Dim sw As New StreamWriter(OutputFile)
             sw.Write(strOutput.ToString)
             sw.Close()
-            MsgBox("Search completed." & vbNewLine & "Output save at " & My.Computer.FileSystem.CurrentDirectory & "\" & txtKeyword.Text & ".txt", MsgBoxStyle.Information)
+            MsgBox("Search completed." & vbNewLine & "Output save at " & OutputFile, MsgBoxStyle.Information)
         Else
             MsgBox("No token found:" & txtKeyword.Text, MsgBoxStyle.Information)
         End If
@@ -311,12 +317,12 @@ Public Class Padānvēṣi
         Dim endIndex As Integer = 0
         Dim sb As New StringBuilder
         Dim searchString As String
-        If chkIncludeInflections.Checked = False Then
+        If IncludeInflections = False Then
             ' Padding with spaces limits matches to whole words between spaces. Without padding it
             ' is a plain substring match, so "run" also matches "running".
-            searchString = " " & txtKeyword.Text.Trim & " "
+            searchString = " " & Keyword & " "
         Else
-            searchString = txtKeyword.Text.Trim
+            searchString = Keyword
         End If
 
         ' Sentence ends include Arabic, Urdu and Devanagari marks as well as Latin punctuation.
