@@ -169,7 +169,6 @@ Public Class Padānvēṣi
         ArgType.alo = alo
         ArgType.l = l
 
-        bgw = New BackgroundWorker
         bgw.WorkerReportsProgress = True
         bgw.WorkerSupportsCancellation = True
         AddHandler bgw.DoWork, AddressOf WorkerDoWork
@@ -251,7 +250,6 @@ Public Class Padānvēṣi
                 alTotal.Item(i) = ""
             Next
             alTotal.Clear()
-        strOutput = sb.ToString.Trim
         'Clean html
         strOutput = sb.ToString.Trim
         sb.Length = 0
@@ -262,7 +260,7 @@ Public Class Padānvēṣi
             'Write to disk
             Dim OutputFile As String = My.Computer.FileSystem.CurrentDirectory & "\" & String.Join("_", txtKeyword.Text.Split(Path.GetInvalidFileNameChars)) & ".txt"
             Dim sw As New StreamWriter(OutputFile)
-            sw.Write(strOutput.ToString)
+            sw.Write(strOutput)
             sw.Close()
             MsgBox("Search completed." & vbNewLine & "Output save at " & OutputFile, MsgBoxStyle.Information)
         Else
